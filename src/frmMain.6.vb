@@ -549,6 +549,8 @@ Partial Public Class frmMain
         End Try
 
         NUMERO_CARICO = numCarico
+        ' Lines added while editing take the load's own document number from column 1.
+        NUMERO_DOC = ListViewArchCarichi.Items(ListViewArchCarichi.FocusedItem.Index).SubItems(1).Text
 
         If mCarico.RestoreBCK(NUMERO_CARICO) = True Then
 
