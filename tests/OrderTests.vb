@@ -1,0 +1,52 @@
+Public Class OrderTests
+    Inherits MaestroTest
+
+    ''' <summary>Adds an article to the order being written as Aggiungi does.</summary>
+    Private Shared Sub Add(ByVal codice As String, ByVal barcode As String, ByVal descrizione As String, ByVal prezzo As String, ByVal qta As Integer)
+        If mOrdini.FindArticoloOrdini("ordini_bck", codice, NUMERO_ORDINE) Then
+            Assert.True(mOrdini.Update("ordini_bck", codice, CDec(prezzo), mOrdini.GetQta("ordini_bck", codice) + qta, NUMERO_ORDINE, CODICE_CLIENTE, 1))
+        Else
+            Assert.True(mOrdini.InsertNew("ordini_bck", barcode, codice, descrizione, prezzo, qta, NUMERO_ORDINE, CODICE_CLIENTE, 1))
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub AnOrderIsMergedSavedEditedAndDeleted()
+        Import()
+        NUMERO_ORDINE = mOrdini.GetNewCodice()
+        CODICE_CLIENTE = 1
+        Assert.Equal(1, NUMERO_ORDINE)
+        Add("101", "8001234567890", "Martello", "12.50", 2)
+        Add("102", "8001234567891", "Cacciavite", "3.20", 1)
+        Add("101", "8001234567890", "Martello", "12.50", 3)
+        Assert.True(mOrdini.Delete("ordini_bck", NUMERO_ORDINE, "102"))
+        Assert.True(mOrdini.SaveToDB(NUMERO_ORDINE))
+
+        Assert.Equal({"1;101;8001234567890;5;62.5;1"}, Rows("select prog, codice, barcode, quantita, prztot, codcliente from ordini"))
+        Assert.Empty(Rows("select * from ordini_bck"))
+        Assert.Equal(2, mOrdini.GetNewCodice())
+
+        Assert.True(mOrdini.RestoreBCK(1))
+        Assert.Equal({"1;101;5"}, Rows("select prog, codice, quantita from ordini_bck"))
+        Assert.True(mOrdini.Delete("ordini", 1))
+        Assert.Empty(Rows("select * from ordini"))
+    End Sub
+
+    <Fact>
+    Public Sub ANewCustomerTakesTheNextCode()
+        Dim last As Integer = CInt(Rows("select codice from codici").Single())
+        Dim code As Integer = mCliente.InsertNew("Verdi Anna")
+        Assert.Equal(last + 1, code)
+        Assert.Equal({code.ToString()}, Rows("select codice from codici"))
+        Assert.Equal("Verdi Anna", New Cliente(code).RagioNeSociale)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedStatementReachesTheSqlCeExceptionHandler()
+        Execute("drop table ordini_bck")
+        Dim boxes As List(Of String) = Closing(Sub() Assert.False(mOrdini.Delete("ordini_bck", 1)))
+        Assert.StartsWith("SqlCeData:", boxes.Single())
+        Assert.Contains("no such table: ordini_bck", boxes.Single())
+    End Sub
+
+End Class
