@@ -1,7 +1,7 @@
 Public Class TransferTests
     Inherits MaestroTest
 
-    Private Shared Sub Write()
+    Private Shared Sub AddAnOrderAndALoad()
         Import()
         NUMERO_ORDINE = 1
         Assert.True(mOrdini.InsertNew("ordini", "8001234567890", "101", "Martello", 12.5D, 2, 1, 1, 1))
@@ -11,7 +11,7 @@ Public Class TransferTests
 
     <Fact>
     Public Sub OrdersAndLoadsAreSentToThePcFolderAndEmptied()
-        Write()
+        AddAnOrderAndALoad()
         Dim boxes As List(Of String) = Closing(Sub()
                                                    Assert.True(mOrdini.SaveToFile(1))
                                                    Assert.True(mCarico.SaveToFile(1))
@@ -27,7 +27,7 @@ Public Class TransferTests
 
     <Fact>
     Public Sub WithoutAPcFolderNothingIsSentAndTheRowsStay()
-        Write()
+        AddAnOrderAndALoad()
         COMPUTER_NAME = ""
         Dim boxes As List(Of String) = Closing(Sub()
                                                    Assert.False(mOrdini.SaveToFile(1))
