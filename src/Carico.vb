@@ -325,9 +325,10 @@ Public Class Carico
             command.Parameters.Add(New SqlServerCe.SqlCeParameter("@bolla", "" & num_doc))
             command.ExecuteNonQuery()
             command.Dispose()
-            ' Stores the global NUMERO_CARICO as the last used receipt number, not num_carico. Its
-            ' result is ignored, so the insert still counts as a success if this step fails.
-            SetMaxCode(NUMERO_CARICO)
+            ' Stores the global NUMERO_CARICO, not num_carico, when it is above the last used receipt
+            ' number, so the counter never goes down while an older receipt is edited. Its result
+            ' is ignored, so the insert still counts as a success if this step fails.
+            If NUMERO_CARICO >= GetNewCodice() Then SetMaxCode(NUMERO_CARICO)
             '*****
 
             Return True  'Successfully inserted new record. 

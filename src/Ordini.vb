@@ -315,9 +315,9 @@ Public Class Ordini
             cmd.Parameters.Add(New SqlCeParameter("@codice", codice & ""))
             cmd.ExecuteNonQuery()
             cmd.Dispose()
-            ' Records NUMERO_ORDINE so GetNewCodice hands out the next number. Its result is not
-            ' checked, so the insert still reports True.
-            SetMaxCode(NUMERO_ORDINE)
+            ' Records NUMERO_ORDINE when it is above the stored number, so the counter never goes
+            ' down while an older order is edited. Its result is not checked.
+            If NUMERO_ORDINE >= GetNewCodice() Then SetMaxCode(NUMERO_ORDINE)
             Return True
         Catch SQLexc As SqlCeException
             ShowErrors(SQLexc)

@@ -26,10 +26,23 @@ Public Class OrderTests
         Assert.Empty(Rows("select * from ordini_bck"))
         Assert.Equal(2, mOrdini.GetNewCodice())
 
+        NUMERO_ORDINE = mOrdini.GetNewCodice()
+        Add("102", "8001234567891", "Cacciavite", "3.20", 1)
+        Assert.True(mOrdini.SaveToDB(NUMERO_ORDINE))
+
+        NUMERO_ORDINE = 1
         Assert.True(mOrdini.RestoreBCK(1))
         Assert.Equal({"1;101;5"}, Rows("select prog, codice, quantita from ordini_bck"))
+        Add("102", "8001234567891", "Cacciavite", "3.20", 4)
+        Assert.True(mOrdini.SaveToDB(NUMERO_ORDINE))
+        NUMERO_ORDINE = mOrdini.GetNewCodice()
+        Assert.Equal(3, NUMERO_ORDINE)
+        Add("101", "8001234567890", "Martello", "12.50", 1)
+        Assert.True(mOrdini.SaveToDB(NUMERO_ORDINE))
+        Assert.Equal({"1;101;5", "1;102;4", "2;102;1", "3;101;1"}, Rows("select prog, codice, quantita from ordini order by prog, codice"))
+
         Assert.True(mOrdini.Delete("ordini", 1))
-        Assert.Empty(Rows("select * from ordini"))
+        Assert.Equal({"2;102;1", "3;101;1"}, Rows("select prog, codice, quantita from ordini order by prog"))
     End Sub
 
     <Fact>

@@ -32,10 +32,23 @@ Public Class ReceiptTests
         Assert.Empty(Rows("select * from carico_bck"))
         Assert.Equal(2, mCarico.GetNewCodice())
 
+        NUMERO_CARICO = mCarico.GetNewCodice()
+        Add("101", "8001234567890", "Martello", 1)
+        Assert.True(mCarico.SaveToDB(NUMERO_CARICO))
+
+        NUMERO_CARICO = 1
         Assert.True(mCarico.RestoreBCK(1))
         Assert.Equal(2, Rows("select * from carico_bck").Count)
+        Add("101", "8001234567890", "Martello", 3)
+        Assert.True(mCarico.SaveToDB(NUMERO_CARICO))
+        NUMERO_CARICO = mCarico.GetNewCodice()
+        Assert.Equal(3, NUMERO_CARICO)
+        Add("102", "8001234567891", "Cacciavite", 1)
+        Assert.True(mCarico.SaveToDB(NUMERO_CARICO))
+        Assert.Equal({"1;" & id & ";50", "1;102;4", "1;101;3", "2;101;1", "3;102;1"}, Rows("select prog, codice, quantita from carico order by prog, codice desc"))
+
         Assert.True(mCarico.Delete("carico", 1))
-        Assert.Empty(Rows("select * from carico"))
+        Assert.Equal({"2;101;1", "3;102;1"}, Rows("select prog, codice, quantita from carico order by prog"))
     End Sub
 
 End Class
