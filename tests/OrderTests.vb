@@ -24,9 +24,9 @@ Public Class OrderTests
 
         Assert.Equal({"1;101;8001234567890;5;62.5;1"}, Rows("select prog, codice, barcode, quantita, prztot, codcliente from ordini"))
         Assert.Empty(Rows("select * from ordini_bck"))
-        Assert.Equal(2, mOrdini.GetNewCodice())
 
         NUMERO_ORDINE = mOrdini.GetNewCodice()
+        Assert.Equal(2, NUMERO_ORDINE)
         Add("102", "8001234567891", "Cacciavite", "3.20", 1)
         Assert.True(mOrdini.SaveToDB(NUMERO_ORDINE))
 

@@ -30,9 +30,9 @@ Public Class ReceiptTests
 
         Assert.Equal({"1;" & id & ";50;1;B77", "1;102;4;1;B77"}, Rows("select prog, codice, quantita, codfornitore, bolla from carico order by codice desc"))
         Assert.Empty(Rows("select * from carico_bck"))
-        Assert.Equal(2, mCarico.GetNewCodice())
 
         NUMERO_CARICO = mCarico.GetNewCodice()
+        Assert.Equal(2, NUMERO_CARICO)
         Add("101", "8001234567890", "Martello", 1)
         Assert.True(mCarico.SaveToDB(NUMERO_CARICO))
 
