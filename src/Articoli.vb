@@ -12,6 +12,10 @@ Public Class Articoli
     ''' </summary>
     Public drMaestro As SqlCeDataReader
 
+    ''' <summary>
+    ''' True once the import has inserted the fixed 'Tutte' category.
+    ''' </summary>
+    Private tutteInserita As Boolean
 
     ''' <summary>
     ''' Adds an article with the next progressive code and returns that code, or -1 after showing
@@ -82,6 +86,8 @@ Public Class Articoli
 
         Finally
 
+            If drCodici IsNot Nothing Then drCodici.Dispose()
+            If cmdMaestro IsNot Nothing Then cmdMaestro.Dispose()
 
         End Try
 
@@ -97,14 +103,18 @@ Public Class Articoli
         Try
 
             'FASE 0 INSERIMENTO VOCE TUTTE
-            str = "INSERT INTO categorie (codcat, descrizione) VALUES (-1,'Tutte')"
+            ' Only the first category line of an import inserts it.
+            If Not tutteInserita Then
+                str = "INSERT INTO categorie (codcat, descrizione) VALUES (-1,'Tutte')"
 
-            cmdMaestro = cnMaestro.CreateCommand()
-            'definisco il comando...
-            cmdMaestro.CommandText = str
-            'eseguo la query
-            cmdMaestro.ExecuteNonQuery()
-            cmdMaestro.Dispose()
+                cmdMaestro = cnMaestro.CreateCommand()
+                'definisco il comando...
+                cmdMaestro.CommandText = str
+                'eseguo la query
+                cmdMaestro.ExecuteNonQuery()
+                cmdMaestro.Dispose()
+                tutteInserita = True
+            End If
 
 
             ' Each field is the text before the next ';'. The remainder after that ';' is trimmed,
@@ -572,6 +582,7 @@ Public Class Articoli
             cmdMaestro.CommandText = "delete from categorie"
             cmdMaestro.ExecuteNonQuery()
             cmdMaestro.Dispose()
+            tutteInserita = False
 
             'CLIENTI
             cmdMaestro = cnMaestro.CreateCommand()
@@ -597,11 +608,17 @@ Public Class Articoli
             cmdMaestro.ExecuteNonQuery()
             cmdMaestro.Dispose()
 
+            'DITTA
+            cmdMaestro = cnMaestro.CreateCommand()
+            cmdMaestro.CommandText = "delete from ditta"
+            cmdMaestro.ExecuteNonQuery()
+            cmdMaestro.Dispose()
+
             new_line = fileANA.ReadLine
             ' Section headers must match exactly, brackets and case included. A header line is
-            ' never passed to a loader: its case reads the next line, and that line is handled
-            ' below under the new section. Lines before the first header leave section empty and
-            ' are skipped.
+            ' never passed to a loader: its case reads the next line and goes back to the top of
+            ' the loop, so an empty section, or a header at the end of the file, loads nothing.
+            ' Lines before the first header leave section empty and are skipped.
             While Not (new_line Is Nothing)
 
                 Select Case new_line
@@ -610,26 +627,31 @@ Public Class Articoli
 
                         section = new_line
                         new_line = fileANA.ReadLine
+                        Continue While
 
                     Case "[CATEGORIE]"
 
                         section = new_line
                         new_line = fileANA.ReadLine
+                        Continue While
 
                     Case "[CLIENTI]"
 
                         section = new_line
                         new_line = fileANA.ReadLine
+                        Continue While
 
                     Case "[FORNITORI]"
 
                         section = new_line
                         new_line = fileANA.ReadLine
+                        Continue While
 
                     Case "[DITTA]"
 
                         section = new_line
                         new_line = fileANA.ReadLine
+                        Continue While
 
                 End Select
 
@@ -656,9 +678,8 @@ Public Class Articoli
 
 
 
-                ' After a header this skips the data line just handled. Reading stops at end of
-                ' file, when ReadLine returns Nothing. The first line that fails to load ends the
-                ' import with False and keeps the rows inserted so far.
+                ' Reading stops at end of file, when ReadLine returns Nothing. The first line that
+                ' fails to load ends the import with False and keeps the rows inserted so far.
                 new_line = fileANA.ReadLine
 
             End While

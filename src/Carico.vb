@@ -52,9 +52,8 @@ Public Class Carico
     Public Function SaveToFile(ByVal flag_mod As Integer) As Boolean
 
         Dim SQL As String = ""
-        ' Date parts are not zero-padded, so day 5 at 14:03:07.045 gives "CR5143745.txt".
-        Dim nomefile = "CR" & Now.Day & Now.Hour & Now.Minute & _
-                        Now.Second & Now.Millisecond & ".txt"
+        ' Date parts are zero-padded, so day 5 at 14:03:07.045 gives "CR05140307045.txt".
+        Dim nomefile = "CR" & Format(Now, "ddHHmmssfff") & ".txt"
         Dim record As String = ""
         Dim command As SqlServerCe.SqlCeCommand = Nothing
         Dim drMaestro As SqlServerCe.SqlCeDataReader = Nothing
@@ -62,14 +61,14 @@ Public Class Carico
         Dim k As Integer
         Dim numrec As Integer
         Dim FileWriter As System.IO.StreamWriter
-        FileWriter = System.IO.File.CreateText(DIR_WORK_CE & nomefile)
         Try
             ' COMPUTER_NAME is the prefix of the target path at the copy step, so nothing is
-            ' exported without it.
+            ' exported, and no file is made, without it.
             If COMPUTER_NAME = "" Then
                 MsgBox("E' necessario inserire in nome del computer. Trasferimento non effettuato!", MsgBoxStyle.Critical)
                 Return False
             End If
+            FileWriter = System.IO.File.CreateText(DIR_WORK_CE & nomefile)
 
             ' The column order here is the field order of each exported line, e.g. "12;345;SCREW
             ' M6;8001234567890;10;7;B99;". NULL values become empty fields.
@@ -110,6 +109,8 @@ Public Class Carico
                 k = 0
             Loop
             FileWriter.Close()
+            command.Dispose()
+            drMaestro.Dispose()
 
             ' An empty export leaves no file behind.
             If numrec = 0 Then
@@ -305,8 +306,9 @@ Public Class Carico
 
 
     ''' <summary>
-    ''' Adds one receipt line. Qta and Today are turned into text with the device's culture settings
-    ''' before they reach SQL. Barcode, description and delivery note are passed as parameters.
+    ''' Adds one receipt line. Qta is turned into text with a decimal point, and Today with the
+    ''' device's culture settings, before they reach SQL. Barcode, description and delivery note are
+    ''' passed as parameters.
     ''' </summary>
     Public Function InsertNew(ByVal table As String, ByVal barcode As String, ByVal codice As Integer, ByVal ArticoloNew As String, ByVal Qta As Decimal, ByVal num_carico As Integer, ByVal codfornitore As Integer, ByVal num_doc As String) As Boolean
 
@@ -316,7 +318,7 @@ Public Class Carico
         Try
             '***** inserisco riga
             Dim SQL As String = "INSERT into " & table & " (prog, barcode, descrizion, codice, quantita, codfornitore, bolla, data)" & _
-                                " values ('" & num_carico & "',@barcode,@descrizion,'" & codice & "','" & Qta & "'," & _
+                                " values ('" & num_carico & "',@barcode,@descrizion,'" & codice & "','" & Qta.ToString.Replace(",", ".") & "'," & _
                                 codfornitore & ",@bolla,'" & Today & "')"
             command = New SqlServerCe.SqlCeCommand(SQl, cnMaestro)
             command.CommandText = sql
@@ -356,7 +358,7 @@ Public Class Carico
 
         Try
             sql = "UPDATE " & table & _
-                  " set quantita = " & Qta & _
+                  " set quantita = " & Qta.ToString.Replace(",", ".") & _
                   ", codfornitore = " & codfornitore & _
                   " WHERE codice = @codice" & _
                   " AND prog = " & num_carico
@@ -427,6 +429,7 @@ Public Class Carico
             command.CommandText = sql
             command.Parameters.Add(New SqlServerCe.SqlCeParameter("@codice", "" & codice))
             command.ExecuteNonQuery()
+            command.Dispose()
             Return True
 
         Catch sqlexception As SqlServerCe.SqlCeException

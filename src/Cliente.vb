@@ -47,6 +47,7 @@ Public Class Cliente
                 myPartitaIVA = dr.GetValue(4).ToString
             End If
             command.Dispose()
+            dr.Dispose()
         Catch sqlexception As SqlServerCe.SqlCeException
             ShowErrors(sqlexception)
         Catch ex As Exception
@@ -94,9 +95,10 @@ Public Class Cliente
         Dim command As SqlServerCe.SqlCeCommand = Nothing
         Try
             ' This local hides the myCode field, so Codice on this object does not change. A
-            ' failed read in GetNewCodice gives 0, which is then used as the code.
+            ' failed read in GetNewCodice gives 0, and nothing is inserted.
             Dim myCode As Integer
             myCode = GetNewCodice()
+            If myCode = 0 Then Return -1
 
             Dim SQl As String = "INSERT into clienti (codcliente,descrizione) " & _
                          " values (" & myCode & ", @descrizione)"
@@ -122,13 +124,14 @@ Public Class Cliente
             MessageBox.Show(ex.Message, "MaestroData")
             Return -1
         Finally
+            If command IsNot Nothing Then command.Dispose()
         End Try
     End Function
 
 
     ''' <summary>
     ''' Reads codice + 1 from the first row of codici. A NULL codice gives 1, and an empty table
-    ''' makes the read throw and returns 0.
+    ''' makes the read throw, shows the error and returns 0.
     ''' </summary>
     Private Function GetNewCodice() As Integer
         Try
@@ -146,12 +149,13 @@ Public Class Cliente
                 GetNewCodice = CType(drContatore.GetValue(0), Integer)
             End If
             command.Dispose()
+            drContatore.Dispose()
             Cursor.Current = Cursors.Default
         Catch sqlexception As SqlServerCe.SqlCeException
             ShowErrors(sqlexception)
             Return 0
         Catch ex As Exception
-            Console.WriteLine(ex.Message)
+            MessageBox.Show(ex.Message, "MaestroData")
             Return 0
         End Try
     End Function

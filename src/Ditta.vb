@@ -36,6 +36,7 @@ Public Class Ditta
             If Not myReader.IsDBNull(4) Then myPiva = myReader.GetValue(4).ToString()
 
             myCmd.Dispose()
+            myReader.Dispose()
             Cursor.Current = Cursors.Default
 
         Catch ex As SqlServerCe.SqlCeException
@@ -44,6 +45,8 @@ Public Class Ditta
             MaestroData.ShowErrors(ex)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "MaestroData")
+        Finally
+            Cursor.Current = Cursors.Default
         End Try
 
     End Sub

@@ -40,8 +40,8 @@ Public Class Ordini
     Public Function SaveToFile(ByVal flag_mod As Integer) As Boolean
         Dim cmd As SqlCeCommand
         Dim sExportPC As String
-        ' The parts are not zero-padded, e.g. day 5 at 14:03:07.045 gives "OR5143745.txt".
-        sExportPC = "OR" & Now.Day & Now.Hour & Now.Minute & Now.Second & Now.Millisecond & ".txt"
+        ' The parts are zero-padded, e.g. day 5 at 14:03:07.045 gives "OR05140307045.txt".
+        sExportPC = "OR" & Format(Now, "ddHHmmssfff") & ".txt"
         cmd = Nothing
         Try
             ' COMPUTER_NAME is the destination folder prefix, so it is checked before any file is
@@ -56,11 +56,11 @@ Public Class Ordini
 
             Dim sSql As String
 
-            ' This is an inner join, so lines whose codcliente has no row in clienti are not
-            ' written, yet the later "delete from ordini" removes them too.
+            ' A left join, so a line whose codcliente has no row in clienti is written too, with an
+            ' empty name, before the later "delete from ordini" removes it.
             sSql = "Select o.prog, o.barcode, o.quantita, o.codcliente, c.descrizione, o.cod_listino " & _
-            " from ordini o, clienti c " & _
-            " where o.codcliente = c.codcliente"
+            " from ordini o left join clienti c " & _
+            " on o.codcliente = c.codcliente"
             cmd = New SqlCeCommand(sSql, cnMaestro)
             drOrdini = cmd.ExecuteReader()
 
@@ -104,6 +104,8 @@ Public Class Ordini
                 ik = 0
             End While
             s1.Close()
+            drOrdini.Dispose()
+            cmd.Dispose()
 
             ' With no rows and flag_mod other than 0, the empty export is deleted and True is
             ' returned with no message.
@@ -126,6 +128,7 @@ Public Class Ordini
                 sSql = " delete from ordini"
                 cmd = New SqlCeCommand(sSql, cnMaestro)
                 drOrdini = cmd.ExecuteReader()
+                cmd.Dispose()
             End If
 
             'Cancello file
@@ -273,7 +276,7 @@ Public Class Ordini
         prztot = PrzOrdini * Qta
         Try
             Dim SQLStatement As String = "UPDATE " & table & " set quantita = " _
-            & Qta & ",  prztot = " & prztot.ToString.Replace(",", ".") & ", codcliente = " & codcliente _
+            & Qta.ToString.Replace(",", ".") & ",  prztot = " & prztot.ToString.Replace(",", ".") & ", codcliente = " & codcliente _
             & ", cod_listino = " & cod_listino _
             & " WHERE codice = @codice AND prog = " & num_ordine
 
@@ -302,10 +305,11 @@ Public Class Ordini
             Dim sqlstatement As String
             prezzo = PrzOrdini
             prztot = PrzOrdini * Qta
-            ' prog comes from NUMERO_ORDINE and the date from Today, as text.
+            ' prog comes from NUMERO_ORDINE and the date from Today, as text. The amounts take a
+            ' decimal point whatever the device's culture.
             sqlstatement = "INSERT into " & table & " (prog,descrizion,barcode,codice, przvend, prztot, quantita, codcliente, data, cod_listino " & _
             ") values ('" & NUMERO_ORDINE & "', @descrizion, @barcode, @codice, " & _
-            prezzo.ToString.Replace(",", ".") & ", " & prztot.ToString.Replace(",", ".") & ", " & Qta & "," & _
+            prezzo.ToString.Replace(",", ".") & ", " & prztot.ToString.Replace(",", ".") & ", " & Qta.ToString.Replace(",", ".") & "," & _
             codcliente & ", '" & Today & "'," & cod_listino & ")"
 
             cmd = New SqlCeCommand(sqlstatement, cnMaestro)

@@ -67,9 +67,10 @@ Public Class UtilityFiles
         End Try
     End Function
     Public Shared Function ReadFileINI(ByVal sourceFileName As String) As Boolean
+        Dim s As StreamReader = Nothing
         Try
             If File.Exists(sourceFileName) Then
-                Dim s As StreamReader = File.OpenText(sourceFileName)
+                s = File.OpenText(sourceFileName)
                 Dim Stringa As String
 
                 Stringa = s.ReadLine()
@@ -85,7 +86,7 @@ Public Class UtilityFiles
                 COD_ATTIVAZIONE = Stringa.Substring(12) 'ATTIVAZIONE=
                 Stringa = s.ReadLine()
                 ' CInt throws on non-numeric text, and the result is False even though the first
-                ' four settings were already loaded.
+                ' four settings were already loaded. The file is closed either way.
                 TIPO_RICERCA = CInt(Stringa.Substring(8)) 'RICERCA=
                 s.Close()
                 Return True
@@ -95,6 +96,8 @@ Public Class UtilityFiles
         Catch e As Exception
             Console.WriteLine("The process failed: {0}", e.ToString())
             Return False
+        Finally
+            If s IsNot Nothing Then s.Close()
         End Try
     End Function
     Public Shared Sub TextFromFile(ByVal FILE_NAME As String)

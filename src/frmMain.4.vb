@@ -109,11 +109,15 @@ Partial Public Class frmMain
             Else
 
                 'Gestire il caso che il segno è all'inizio e alla fine
-                For i = 1 To qta.Length - 1
+                For i = 0 To qta.Length - 1
                     cont = qta.Chars(i)
                     Select Case cont.ToString
 
                         Case "0", "1", "2", "3", "4", "5", "6", "7", "8", "9"
+
+                        Case "-", "+"
+                            ' Only the first character may be a sign.
+                            If i > 0 Then bEsito = False
 
                         Case Else
                             bEsito = False
@@ -123,8 +127,8 @@ Partial Public Class frmMain
             End If
 
             ' The length limit counts the first character, so "-1234" and "99999" pass but
-            ' "123456" fails.
-            If bEsito And qta.Length <= 5 Then
+            ' "123456" and an empty quantity fail.
+            If bEsito And qta.Length > 0 And qta.Length <= 5 Then
                 ValidaNum = True
             Else
                 MsgBox("Numero non valido")
@@ -479,6 +483,8 @@ Partial Public Class frmMain
             Return False
 
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
+            If cmd IsNot Nothing Then cmd.Dispose()
         End Try
     End Function
 

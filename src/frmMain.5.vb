@@ -109,8 +109,9 @@ Partial Public Class frmMain
                 printer.JustifyHoriz = PrinterCE.JUSTIFY_HORIZ.RIGHT_JUSTIFY
                 printer.DrawText(listViewOrdine.Items(count).SubItems(6).Text, 5700, salto_riga + incremento_riga)
                 ' The VAT code is used directly as a percentage of the line amount. For example,
-                ' code 22 on an amount of 50.00 adds 11.00 to the tax total.
-                totiva += (CDec(listViewOrdine.Items(count).SubItems(6).Text) * CDec(listViewOrdine.Items(count).SubItems(2).Text)) / 100
+                ' code 22 on an amount of 50.00 adds 11.00 to the tax total. An article with no VAT
+                ' code adds nothing.
+                totiva += (Val(listViewOrdine.Items(count).SubItems(6).Text) * CDec(listViewOrdine.Items(count).SubItems(2).Text)) / 100
 
                 count += 1
                 salto_riga = salto_riga + incremento_riga
@@ -138,7 +139,7 @@ Partial Public Class frmMain
             printer.FontBold = False
             printer.FontSize = 10
             printer.JustifyHoriz = PrinterCE.JUSTIFY_HORIZ.RIGHT_JUSTIFY
-            printer.DrawText(totfat.ToString, 2800, salto_riga + 150)
+            printer.DrawText(Format(totfat, "0.00"), 2800, salto_riga + 150)
 
             printer.JustifyHoriz = PrinterCE.JUSTIFY_HORIZ.LEFT_JUSTIFY
             printer.DrawRoundedRect(2900, salto_riga, 4300, salto_riga + 400, 200, 200)
@@ -174,10 +175,12 @@ Partial Public Class frmMain
             printer.EndDoc()
 
         Catch ex As PrinterCEException
-            printer.ShutDown()
+            ' The printer is shut down once, and only when it was made.
+            If printer IsNot Nothing Then printer.ShutDown()
+            printer = Nothing
             Exit Sub
         Finally
-            printer.ShutDown()
+            If printer IsNot Nothing Then printer.ShutDown()
         End Try
     End Sub
 
@@ -321,6 +324,8 @@ Partial Public Class frmMain
             retval = False
             Return retval
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
+            If cmdArticoli IsNot Nothing Then cmdArticoli.Dispose()
         End Try
         Return retval
     End Function
@@ -366,13 +371,13 @@ Partial Public Class frmMain
                                 lvichild2.Text = dr.GetValue(i).ToString
                                 nr = nr + CInt(dr.GetValue(i))
                             Else
-                                lvichild2.SubItems.Add("0")
+                                lvichild2.Text = "0"
                             End If
                         Case 1
                             If Not dr.IsDBNull(i) Then
                                 lvichild2.SubItems.Add(dr.GetValue(i).ToString)
                             Else
-                                lvichild2.Text = ""
+                                lvichild2.SubItems.Add("")
                             End If
                         Case 2
                             If Not dr.IsDBNull(i) Then
@@ -421,6 +426,8 @@ Partial Public Class frmMain
             retval = False
             Return retval
         Finally
+            If dr IsNot Nothing Then dr.Dispose()
+            If cmdOrdine IsNot Nothing Then cmdOrdine.Dispose()
         End Try
         Return retval
     End Function
@@ -635,21 +642,21 @@ Partial Public Class frmMain
         Cursor.Current = Cursors.WaitCursor
 
         ' LOADAPP stays False while the four lists are rebuilt and is set back to True afterwards.
-        ' The buttons are enabled whenever the file load succeeds, whatever the four list loads
-        ' return.
+        ' The buttons are enabled whenever the file load succeeds, whatever the list loads return,
+        ' except the goods-in ones, which need a supplier.
         If mArticoli.LoadFileANAGS() Then
             LOADAPP = False
             CreateMyListArchArticoli()
             CreateMyListClienti()
-            CreateMyListFornitori()
+            Dim fornitori As Boolean = CreateMyListFornitori()
             CreateMyListCategorie()
             MsgBox("Il Magazzino è stato caricato con successo!", MsgBoxStyle.Information)
             LOADAPP = True
             btnCercaArticolo.Enabled = True
-            btnCarico.Enabled = True
+            btnCarico.Enabled = fornitori
             btnOrdineCliente.Enabled = True
             picCercaArticolo.Enabled = True
-            pictArchCarichi.Enabled = True
+            pictArchCarichi.Enabled = fornitori
             pictArchOrdini.Enabled = True
         Else
             MsgBox("Il Magazzino non è stato caricato!", MsgBoxStyle.Information)

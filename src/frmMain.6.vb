@@ -17,24 +17,25 @@ Partial Public Class frmMain
         Dim arrValue As Integer
 
         ' The quantity comes from the new-article panel while it is showing, otherwise from the
-        ' list panel box. A failing value refocuses the box it came from.
+        ' list panel box. It is checked as typed, before it becomes a number, and a failing value
+        ' refocuses the box it came from.
         If pnlNewArticolo.Visible = True Then
-            arrValue = cntQtaNewArt.Text
 
-            If Not ValidaNum(arrValue.ToString) Then
+            If Not ValidaNum(cntQtaNewArt.Text) Then
                 cntQtaNewArt.Focus()
                 cntQtaNewArt.SelectAll()
                 Exit Sub
             End If
+            arrValue = cntQtaNewArt.Text
 
         Else
-            arrValue = cntQta.Text
 
-            If Not ValidaNum(arrValue.ToString) Then
+            If Not ValidaNum(cntQta.Text) Then
                 cntQta.Focus()
                 cntQta.SelectAll()
                 Exit Sub
             End If
+            arrValue = cntQta.Text
 
 
         End If

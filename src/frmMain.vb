@@ -17,7 +17,8 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Builds the whole session. The database is opened, settings and lists are loaded, and the
-    ''' form is shown modally, so New does not return to its caller until the form is closed.
+    ''' form is shown modally, so New does not return to its caller until the form is closed. When
+    ''' the database fails to open, the program ends instead.
     ''' </summary>
     Public Sub New()
         MyBase.New()
@@ -67,9 +68,10 @@ Partial Public Class frmMain
             ' LOADAPP is set only on the success path, after loading has finished.
             LOADAPP = True
         Else
-            ' Application.Exit does not leave this constructor, so the lines after End If still
-            ' run when the database failed to open.
+            ' Application.Exit does not leave this constructor, so Exit Sub does: the form is not
+            ' shown, and the message loop that Main then starts ends at once.
             Application.Exit()
+            Exit Sub
         End If
         ' ShowDialog blocks inside the constructor. Everything below it runs only after the user
         ' has closed the main form.

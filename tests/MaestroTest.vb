@@ -15,6 +15,7 @@ Public MustInherit Class MaestroTest
 1;Ferramenta Rossi;Via Roma 1;20100 Milano;01234567890;
 [CATEGORIE]
 1;Utensili;
+2;Vernici;
 [CLIENTI]
 1;Bianchi Mario;Via Verdi 2;20100 Milano;09876543210;
 2;Neri Luca;Corso Italia 5;10100 Torino;11223344556;
@@ -30,6 +31,7 @@ Public MustInherit Class MaestroTest
         DIR_WORK_CE = root & "/device/"
         COMPUTER_NAME = root & "/pc/"
         COD_ATTIVAZIONE = "ABC123"
+        LOADAPP = False
         Directory.CreateDirectory(DIR_WORK_CE)
         Directory.CreateDirectory(COMPUTER_NAME)
         File.WriteAllBytes(DIR_WORK_CE & DATABASE_NOME_CE, New Byte() {})
@@ -39,6 +41,9 @@ Public MustInherit Class MaestroTest
 
     Public Sub Dispose() Implements IDisposable.Dispose
         myDbData.Close()
+        For Each window As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            window.Dispose()
+        Next
     End Sub
 
     ''' <summary>Imports Anags as PC --> Palmare does.</summary>

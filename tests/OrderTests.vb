@@ -1,3 +1,5 @@
+Imports System.Reflection
+
 Public Class OrderTests
     Inherits MaestroTest
 
@@ -52,6 +54,48 @@ Public Class OrderTests
         Assert.Equal(last + 1, code)
         Assert.Equal({code.ToString()}, Rows("select codice from codici"))
         Assert.Equal("Verdi Anna", New Cliente(code).RagioNeSociale)
+
+        Execute("delete from codici")
+        Dim boxes As List(Of String) = Closing(Sub() Assert.Equal(-1, mCliente.InsertNew("Rossi Ugo")))
+        Assert.Single(boxes)
+        Assert.Empty(Rows("select * from clienti where descrizione = 'Rossi Ugo'"))
+    End Sub
+
+    <Fact>
+    Public Sub AQuantityThatIsNotANumberIsRefusedByAggiungi()
+        Dim main As frmMain = Nothing
+        Closing(Sub() main = New frmMain())
+        PNLSENDER = "pnlOrdine"
+        Dim aggiungi As MethodInfo = GetType(frmMain).GetMethod("btnAggiungi_Click", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim boxes As New List(Of String)
+        For Each qta As String In {"abc", "", "a1", "2"}
+            main.cntQta.Text = qta
+            boxes.AddRange(Closing(Sub() aggiungi.Invoke(main, {main, EventArgs.Empty})))
+        Next
+        Assert.Equal({"Numero non valido", "Numero non valido", "Numero non valido", "Selezionare un articolo!"},
+                     boxes.Select(Function(box) box.Substring(box.IndexOf(": ") + 2)))
+    End Sub
+
+    <Fact>
+    Public Sub AnOrderAndALoadKeepAFractionalQuantityUnderADecimalComma()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        NUMERO_ORDINE = 1
+        NUMERO_CARICO = 1
+        Try
+            Assert.Empty(Closing(
+                Sub()
+                    Assert.True(mOrdini.InsertNew("ordini_bck", "8001234567890", "101", "Martello", 12.5D, 2.5D, 1, 1, 1))
+                    Assert.True(mOrdini.Update("ordini_bck", "101", 12.5D, 1.5D, 1, 1, 1))
+                    Assert.True(mCarico.InsertNew("carico_bck", "8001234567890", 101, "Martello", 2.5D, 1, 1, "B1"))
+                    Assert.True(mCarico.InsertNew("carico_bck", "8001234567891", 102, "Cacciavite", 1, 1, 1, "B1"))
+                    Assert.True(mCarico.Update("carico_bck", "102", 1.5D, 1, 1))
+                End Sub))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal({"101;1.5;18.75"}, Rows("select codice, cast(quantita as real), prztot from ordini_bck"))
+        Assert.Equal({"101;2.5", "102;1.5"}, Rows("select codice, cast(quantita as real) from carico_bck order by codice"))
     End Sub
 
     <Fact>

@@ -22,9 +22,9 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub OpeningADatabaseFileThatDoesNotExistFails()
+    Public Sub WithoutItsDatabaseTheProgramShowsTheErrorAndEnds()
         File.Delete(DIR_WORK_CE & DATABASE_NOME_CE)
-        Dim boxes As List(Of String) = Closing(Sub() Assert.False(New MaestroData().OpenDatabase()))
+        Dim boxes As List(Of String) = Closing(AddressOf frmMain.Main)
         Assert.StartsWith("SqlCeData:", boxes.Single())
         Assert.Contains("Unable to open the database file", boxes.Single())
     End Sub

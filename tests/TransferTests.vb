@@ -5,6 +5,8 @@ Public Class TransferTests
         Import()
         NUMERO_ORDINE = 1
         Assert.True(mOrdini.InsertNew("ordini", "8001234567890", "101", "Martello", 12.5D, 2, 1, 1, 1))
+        NUMERO_ORDINE = 2
+        Assert.True(mOrdini.InsertNew("ordini", "8001234567891", "102", "Cacciavite", 3.2D, 1, 2, 9, 1))
         NUMERO_CARICO = 1
         Assert.True(mCarico.InsertNew("carico", "8001234567891", 102, "Cacciavite", 3, 1, 1, "B77"))
     End Sub
@@ -17,7 +19,7 @@ Public Class TransferTests
                                                    Assert.True(mCarico.SaveToFile(1))
                                                End Sub)
         Assert.Equal(2, boxes.Count)
-        Assert.Equal({"[ABC123]", "1;8001234567890;2;1;Bianchi Mario;1;"},
+        Assert.Equal({"[ABC123]", "1;8001234567890;2;1;Bianchi Mario;1;", "2;8001234567891;1;9;;1;"},
                      File.ReadAllLines(Directory.GetFiles(COMPUTER_NAME, "OR*.txt").Single()))
         Assert.Equal({"[ABC123]", "1;102;Cacciavite;8001234567891;3;1;B77;"},
                      File.ReadAllLines(Directory.GetFiles(COMPUTER_NAME, "CR*.txt").Single()))
@@ -34,7 +36,7 @@ Public Class TransferTests
                                                    Assert.False(mCarico.SaveToFile(1))
                                                End Sub)
         Assert.Equal(2, boxes.Count)
-        Assert.Single(Rows("select * from ordini"))
+        Assert.Equal(2, Rows("select * from ordini").Count)
         Assert.Single(Rows("select * from carico"))
     End Sub
 
