@@ -63,7 +63,7 @@ Public Class Cliente
             Return myCode
         End Get
     End Property
-    ReadOnly Property RagioNeSociale() As String
+    ReadOnly Property RagioneSociale() As String
         Get
             Return myName
         End Get

@@ -57,7 +57,7 @@ Public Class Ditta
         End Get
     End Property
 
-    Public ReadOnly Property RagioNeSociale() As String
+    Public ReadOnly Property RagioneSociale() As String
         Get
             Return myName
         End Get

@@ -10,7 +10,7 @@ Public Class MaestroData
     Private dtArticoli As DataTable
     Private daArticolo As SqlCeDataAdapter
 
-    Private Shared Articoli As MaestroData = Nothing
+    Private Shared Instance As MaestroData = Nothing
 
     '===================================================================
     ' Costructor.
@@ -68,10 +68,10 @@ Public Class MaestroData
     ''' Creates the single shared instance on first call. It does not open the database.
     ''' </summary>
     Public Shared Function GetInstance() As MaestroData
-        If Articoli Is Nothing Then
-            Articoli = New MaestroData()
+        If Instance Is Nothing Then
+            Instance = New MaestroData()
         End If
-        Return Articoli
+        Return Instance
     End Function
 
     ReadOnly Property MaestroConnection() As SqlCeConnection

@@ -9,12 +9,12 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Adds the focused article to the current order or load, merging with a line that has the same
-    ''' barcode.
+    ''' article code.
     ''' </summary>
     Private Sub btnAggiungi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAggiungi.Click
 
         Dim itemArticolo As New ListViewItem
-        Dim arrValue As Integer
+        Dim qtaInserita As Integer
 
         ' The quantity comes from the new-article panel while it is showing, otherwise from the
         ' list panel box. It is checked as typed, before it becomes a number, and a failing value
@@ -26,7 +26,7 @@ Partial Public Class frmMain
                 cntQtaNewArt.SelectAll()
                 Exit Sub
             End If
-            arrValue = cntQtaNewArt.Text
+            qtaInserita = cntQtaNewArt.Text
 
         Else
 
@@ -35,7 +35,7 @@ Partial Public Class frmMain
                 cntQta.SelectAll()
                 Exit Sub
             End If
-            arrValue = cntQta.Text
+            qtaInserita = cntQta.Text
 
 
         End If
@@ -76,14 +76,14 @@ Partial Public Class frmMain
                         ' The listino number 1 to 3 from the radio buttons is also the list column
                         ' that holds that price, so listino 2 reads SubItems(2).
                         prezzo = ListArticolo.Items(ListArticolo.FocusedItem.Index).SubItems(numlistino).Text   'prendi dalla colonna con il numlistino
-                        codice = ListArticolo.Items(ListArticolo.FocusedItem.Index).SubItems(4).Text
-                        barcode = ListArticolo.Items(ListArticolo.FocusedItem.Index).SubItems(5).Text
+                        barcode = ListArticolo.Items(ListArticolo.FocusedItem.Index).SubItems(4).Text
+                        codice = ListArticolo.Items(ListArticolo.FocusedItem.Index).SubItems(5).Text
 
                     Else
                         descrizione = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).Text
                         prezzo = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).SubItems(numlistino).Text   'prendi dalla colonna con il numlistino
-                        codice = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).SubItems(4).Text
-                        barcode = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).SubItems(5).Text
+                        barcode = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).SubItems(4).Text
+                        codice = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).SubItems(5).Text
                     End If
 
                 Catch
@@ -93,20 +93,20 @@ Partial Public Class frmMain
                 End Try
 
                 'verifico se esiste già l'articolo
-                exist = mOrdini.FindArticoloOrdini("ordini_bck", barcode, NUMERO_ORDINE)
+                exist = mOrdini.FindArticoloOrdini("ordini_bck", codice, NUMERO_ORDINE)
 
-                ' A barcode already in this order is merged, not duplicated: 3 in the table plus 2
+                ' An article already in this order is merged, not duplicated: 3 in the table plus 2
                 ' entered saves 5, and the price is rewritten from the current listino in case it
                 ' changed. After either path the customer combo is locked, so the order's lines
                 ' keep one customer.
                 If exist = True Then
                     'stesso articolo-->inserisci la quantita al valore numerico esitente in tabella
-                    Quantita = mOrdini.GetQta("ordini_bck", barcode)
+                    Quantita = mOrdini.GetQta("ordini_bck", codice)
                     'qui update quantita e prezzo visto che il prezzo potrebbe essere cambiato 
-                    mOrdini.Update("ordini_bck", barcode, CDec(prezzo), (Quantita + arrValue), NUMERO_ORDINE, CODICE_CLIENTE, numlistino)
+                    mOrdini.Update("ordini_bck", codice, CDec(prezzo), (Quantita + qtaInserita), NUMERO_ORDINE, CODICE_CLIENTE, numlistino)
                 Else
                     'articolo non presente -->  inserisci il nuovo articolo in tabella
-                    mOrdini.InsertNew("ordini_bck", codice, barcode, descrizione.Replace("'", ""), prezzo, arrValue, NUMERO_ORDINE, CODICE_CLIENTE, numlistino)
+                    mOrdini.InsertNew("ordini_bck", barcode, codice, descrizione.Replace("'", ""), prezzo, qtaInserita, NUMERO_ORDINE, CODICE_CLIENTE, numlistino)
                 End If
 
                 'blocco combo cliente
@@ -117,13 +117,13 @@ Partial Public Class frmMain
                 Try
                     If ListArticolo.Visible Then
                         descrizione = ListArticolo.Items(ListArticolo.FocusedItem.Index).Text
-                        prezzo = ListArticolo.Items(ListArticolo.FocusedItem.Index).SubItems(4).Text
-                        barcode = ListArticolo.Items(ListArticolo.FocusedItem.Index).SubItems(5).Text
+                        barcode = ListArticolo.Items(ListArticolo.FocusedItem.Index).SubItems(4).Text
+                        codice = ListArticolo.Items(ListArticolo.FocusedItem.Index).SubItems(5).Text
                     Else
 
                         descrizione = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).Text
-                        prezzo = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).SubItems(4).Text
-                        barcode = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).SubItems(5).Text
+                        barcode = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).SubItems(4).Text
+                        codice = listViewArchArticoli.Items(listViewArchArticoli.FocusedItem.Index).SubItems(5).Text
                     End If
                 Catch
                     MsgBox("Selezionare un articolo!", MsgBoxStyle.Information)
@@ -131,15 +131,15 @@ Partial Public Class frmMain
                     Exit Sub
                 End Try
 
-                exist = mCarico.FindArticoloCarico("carico_bck", barcode, NUMERO_CARICO)
+                exist = mCarico.FindArticoloCarico("carico_bck", codice, NUMERO_CARICO)
                 ' Same merge for a load: the existing quantity plus the one entered, but the price
                 ' is not rewritten here.
                 If exist = True Then
-                    Quantita = mCarico.GetQta("carico_bck", barcode)
-                    mCarico.Update("carico_bck", barcode, (Quantita + arrValue), NUMERO_CARICO, CODICE_FORNITORE)
+                    Quantita = mCarico.GetQta("carico_bck", codice)
+                    mCarico.Update("carico_bck", codice, (Quantita + qtaInserita), NUMERO_CARICO, CODICE_FORNITORE)
                 Else
                     'articolo non presente -->  inserisci il nuovo articolo in tabella
-                    mCarico.InsertNew("carico_bck", prezzo, barcode, descrizione.Replace("'", ""), arrValue, NUMERO_CARICO, CODICE_FORNITORE, NUMERO_DOC)
+                    mCarico.InsertNew("carico_bck", barcode, codice, descrizione.Replace("'", ""), qtaInserita, NUMERO_CARICO, CODICE_FORNITORE, NUMERO_DOC)
                 End If
                 ' Once a line is added, the supplier can no longer be changed for this load.
                 cmbFornitore.Enabled = False
@@ -347,7 +347,7 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPulisci.Click
+    Private Sub btnPulisci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPulisci.Click
 
         ListArticolo.Visible = False
         listViewArchArticoli.Visible = True
@@ -765,7 +765,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub pictTrasferisci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictArchCarichi.Click
+    Private Sub pictArchCarichi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictArchCarichi.Click
 
         ' Picture and label taps reuse the button handlers. The picture versions add a wait cursor
         ' around the call.
@@ -827,12 +827,12 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub LblCercaArticolo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblCercaArticolo.Click
-        btCercaArtiocolo_Click(sender, e)
+        btnCercaArticolo_Click(sender, e)
     End Sub
 
     Private Sub picCercaArticolo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picCercaArticolo.Click
         Cursor.Current = Cursors.WaitCursor
-        btCercaArtiocolo_Click(sender, e)
+        btnCercaArticolo_Click(sender, e)
         Cursor.Current = Cursors.Default
     End Sub
 

@@ -572,7 +572,7 @@ Partial Public Class frmMain
         ' 1100.
         prce.JustifyHoriz = PrinterCE.JUSTIFY_HORIZ.JUSTIFY_HORIZ_RIGHT
         prce.FontBold = True
-        prce.DrawText(mditta.RagioNeSociale, 1250, 100)
+        prce.DrawText(mditta.RagioneSociale, 1250, 100)
         prce.FontBold = False
 
         prce.FontSize = 9
@@ -593,7 +593,7 @@ Partial Public Class frmMain
         prce.FontBold = False
 
         prce.FontSize = 10
-        prce.DrawText(myCliente.RagioNeSociale, 2800, 400)
+        prce.DrawText(myCliente.RagioneSociale, 2800, 400)
 
         prce.FontSize = 10
         prce.DrawText(myCliente.Indirizzo_1, 2800, 600)

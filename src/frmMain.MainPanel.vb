@@ -534,7 +534,7 @@ Partial Public Class frmMain
 
     Private Function CreateMyListCategorie() As Boolean
         Dim retval As Boolean
-        Dim MaestroDtatSet As DataSet = MaestroData.GetInstance().MaestroDataSet
+        Dim MaestroDataSet As DataSet = MaestroData.GetInstance().MaestroDataSet
         Dim MyTabcategorie As DataTable = Nothing
         Dim sqlDataAdapter As SqlCeDataAdapter = Nothing
         Dim flag As Boolean = False
@@ -550,18 +550,18 @@ Partial Public Class frmMain
             End If
 
             ' Create a new dataset object
-            MaestroDtatSet = New DataSet("maestro")
+            MaestroDataSet = New DataSet("maestro")
 
             ' The data set was just created, so this lookup always finds no table and the fill
             ' below always runs.
-            MyTabcategorie = MaestroDtatSet.Tables("categorie")
+            MyTabcategorie = MaestroDataSet.Tables("categorie")
             ' see if there's a data table with that name in the data set
             If MyTabcategorie Is Nothing Then
                 ' add the "categorie" table to the data set and get a reference 
                 ' to the data table
-                sqlDataAdapter.Fill(MaestroDtatSet, "categorie")
+                sqlDataAdapter.Fill(MaestroDataSet, "categorie")
 
-                MyTabcategorie = MaestroDtatSet.Tables("categorie")
+                MyTabcategorie = MaestroDataSet.Tables("categorie")
                 cmbCategoria.DataSource = MyTabcategorie
                 cmbCategoria.DisplayMember = "descrizione"
                 cmbCategoria.ValueMember = "codcat"
@@ -609,7 +609,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub btCercaArtiocolo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCercaArticolo.Click
+    Private Sub btnCercaArticolo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCercaArticolo.Click
         ' PNLSENDER records which panel opened the article list.
         PNLSENDER = "pnlMain"
         ListArticolo.Visible = False

@@ -121,21 +121,21 @@ Partial Public Class frmMain
 
     Private Sub btnEliminaArticoloOrd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEliminaArticoloOrd.Click
 
-        Dim codBarr As String
+        Dim codice As String
         Try
             ' With no focused row, FocusedItem is Nothing and the access throws. The catch turns
-            ' that into the "select an article" message. Column 4 holds the barcode in the order
-            ' list.
-            codBarr = listViewOrdine.Items(listViewOrdine.FocusedItem.Index).SubItems(4).Text
+            ' that into the "select an article" message. Column 4 holds the article code in the
+            ' order list.
+            codice = listViewOrdine.Items(listViewOrdine.FocusedItem.Index).SubItems(4).Text
         Catch ex As Exception
             MsgBox("Selezionare un articolo!", MsgBoxStyle.Information)
             Exit Sub
         End Try
         Cursor.Current = Cursors.WaitCursor
 
-        ' The row to delete is found by the current order number plus the barcode, not by the list
-        ' position.
-        ModVar.mOrdini.Delete("ordini_bck", ModVar.NUMERO_ORDINE, codBarr)
+        ' The row to delete is found by the current order number plus the article code, not by the
+        ' list position.
+        ModVar.mOrdini.Delete("ordini_bck", ModVar.NUMERO_ORDINE, codice)
 
         listViewOrdine.Items.Remove(listViewOrdine.FocusedItem)
 
@@ -149,18 +149,18 @@ Partial Public Class frmMain
 
     Private Sub btnEliminaArticoloCarico_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEliminaArticoloCarico.Click
 
-        Dim codBarr As String
+        Dim codice As String
         Try
-            ' In the delivery list the barcode is in column 3, not 4 as in the order list.
-            codBarr = ListViewCarico.Items(ListViewCarico.FocusedItem.Index).SubItems(3).Text
+            ' In the delivery list the article code is in column 3, not 4 as in the order list.
+            codice = ListViewCarico.Items(ListViewCarico.FocusedItem.Index).SubItems(3).Text
         Catch ex As Exception
             MsgBox("Selezionare un articolo!", MsgBoxStyle.Information)
             Exit Sub
         End Try
         Cursor.Current = Cursors.WaitCursor
 
-        ' The delivery line is found by the current delivery number plus the barcode.
-        ModVar.mCarico.Delete("carico_bck", ModVar.NUMERO_CARICO, codBarr)
+        ' The delivery line is found by the current delivery number plus the article code.
+        ModVar.mCarico.Delete("carico_bck", ModVar.NUMERO_CARICO, codice)
 
         ListViewCarico.Items.Remove(ListViewCarico.FocusedItem)
 

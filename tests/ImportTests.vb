@@ -12,7 +12,7 @@ Public Class ImportTests
         Assert.Equal({"1;Utensilerie Srl"}, Rows("select codfornitore, descrizione from fornitori"))
         Dim company As New Ditta()
         Assert.Equal({"Ferramenta Rossi", "Via Roma 1", "20100 Milano", "01234567890"},
-                     {company.RagioNeSociale, company.Indirizzo_1, company.Indirizzo_2, company.PartitaIVA})
+                     {company.RagioneSociale, company.Indirizzo_1, company.Indirizzo_2, company.PartitaIVA})
         Assert.Single(Rows("select * from ditta"))
 
         File.WriteAllText(COMPUTER_NAME & FILE_ART_PC, "[DITTA]

@@ -53,7 +53,7 @@ Public Class OrderTests
         Dim code As Integer = mCliente.InsertNew("Verdi Anna")
         Assert.Equal(last + 1, code)
         Assert.Equal({code.ToString()}, Rows("select codice from codici"))
-        Assert.Equal("Verdi Anna", New Cliente(code).RagioNeSociale)
+        Assert.Equal("Verdi Anna", New Cliente(code).RagioneSociale)
 
         Execute("delete from codici")
         Dim boxes As List(Of String) = Closing(Sub() Assert.Equal(-1, mCliente.InsertNew("Rossi Ugo")))
