@@ -45,7 +45,7 @@ Public Class Carico
 
     ''' <summary>
     ''' Exports every row of carico, whatever its prog, to a text file. The file is copied to
-    ''' COMPUTER_NAME through CopyCEPC, and then carico is emptied. With no rows and flag_mod = 0 it
+    ''' COMPUTER_NAME through CopyCEPC, and then carico is emptied. With no rows and flag_mod = SENDWAIT it
     ''' returns False. With no rows and any other flag_mod it returns True without copying. An
     ''' exception shows the error and ends with no Return, which yields False.
     ''' </summary>
@@ -115,7 +115,7 @@ Public Class Carico
             ' An empty export leaves no file behind.
             If numrec = 0 Then
                 System.IO.File.Delete(DIR_WORK_CE & nomefile)
-                If flag_mod = 0 Then
+                If flag_mod = SENDWAIT Then
                     MsgBox("Nessun Carico inserito", MsgBoxStyle.Information)
                     Return False
                 End If

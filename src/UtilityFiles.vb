@@ -15,9 +15,9 @@ Public Class UtilityFiles
             File.Delete(destFileName)
             File.Copy(sourceFileName, destFileName)
             ' wait until copy completes before deleting original
-            If flag_modSync = 0 Then 'if synchronous mod, wait until copy complete 
+            If flag_modSync = SENDWAIT Then 'if synchronous mod, wait until copy complete 
                 ' Spins on the shared COPYFILE flag until the destination exists, then resets it
-                ' so the next call waits again. This only happens when flag_modSync is 0.
+                ' so the next call waits again. This only happens when flag_modSync is SENDWAIT.
                 While Not COPYFILE
                     If File.Exists(destFileName) Then
                         COPYFILE = True

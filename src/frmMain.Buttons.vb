@@ -260,15 +260,13 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub txtBarcode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBarcode.KeyPress
 
-        Dim ex As Integer
         Dim exist As String
         Dim sqlString As String
         Dim StrEdit As String
 
-        ' Only Enter (character 13) starts the lookup; other keys are typed normally.
-        ex = Asc(e.KeyChar)
+        ' Only Enter starts the lookup; other keys are typed normally.
         'enter premuto nella textbox codice barcode
-        If ex = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
 
             If txtBarcode.Text.Trim <> "" Then
 
@@ -371,11 +369,9 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub txtArticolo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtArticolo.KeyPress
 
-        Dim ex As Integer
         Dim sqlString As String
 
-        ex = Asc(e.KeyChar)
-        If ex = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
 
             Cursor.Current = Cursors.WaitCursor
 
@@ -404,7 +400,7 @@ Partial Public Class frmMain
 
 
     Private Sub btnUscitaArchOrd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUscitaArchOrd.Click
-        Me.Text = "Maestro Palm ver 1.0"
+        Me.Text = NOME_APP
         pnlMain.BringToFront()
         ' Leaving the order archive resets both article lists to listino 1, whichever listino the
         ' last order used.
@@ -480,7 +476,7 @@ Partial Public Class frmMain
 
 
     Private Sub btnUscitaArchCar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUscitaArchCar.Click
-        Me.Text = "Maestro Palm ver 1.0"
+        Me.Text = NOME_APP
         pnlMain.BringToFront()
         pnlMain.Focus()
     End Sub
@@ -877,7 +873,7 @@ Partial Public Class frmMain
   
     Private Sub btAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnnulla.Click
         'uscita da ricerca articoli
-        Me.Text = "Maestro Palm ver 1.0"
+        Me.Text = NOME_APP
         pnlMain.Focus()
         pnlMain.BringToFront()
     End Sub

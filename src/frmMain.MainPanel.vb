@@ -682,13 +682,13 @@ Partial Public Class frmMain
 
     Private Sub btnOrdiniCE_PC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOrdiniCE_PC.Click
         Cursor.Current = Cursors.WaitCursor
-        mOrdini.SaveToFile(1)
+        mOrdini.SaveToFile(SENDNOWAIT)
         Cursor.Current = Cursors.Default
     End Sub
 
     Private Sub btnCaricoCE_PC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCaricoCE_PC.Click
         Cursor.Current = Cursors.WaitCursor
-        mCarico.SaveToFile(1)
+        mCarico.SaveToFile(SENDNOWAIT)
         Cursor.Current = Cursors.Default
     End Sub
 

@@ -383,11 +383,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub txtNewArticolo_KeyPress1(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtNewArticolo.KeyPress
-        Dim ic As Integer
-
-        ic = Asc(e.KeyChar)
-        ' Enter (code 13) in the description confirms the entry, the same as the OK button.
-        If ic = 13 Then
+        ' Enter in the description confirms the entry, the same as the OK button.
+        If Asc(e.KeyChar) = Keys.Enter Then
             btnOkNewArticolo_Click(sender, e)
         End If
     End Sub
@@ -403,11 +400,8 @@ Partial Public Class frmMain
 
 
     Private Sub cntQtaNewArt_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles cntQtaNewArt.KeyPress
-        Dim ic As Integer
-
-        ic = Asc(e.KeyChar)
         ' Enter in the quantity field also confirms the new article.
-        If ic = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             btnOkNewArticolo_Click(sender, e)
         End If
     End Sub
@@ -439,7 +433,7 @@ End Class
 
 Module ModVar
     ''' <summary>
-    ''' This text is set as the window title after the configuration is confirmed.
+    ''' The window title of the main panel, and the version shown on it.
     ''' </summary>
     Public Const NOME_APP As String = "Maestro Palm ver 1.0"
 

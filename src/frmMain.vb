@@ -42,7 +42,7 @@ Partial Public Class frmMain
             ' pnlMain is brought in front of the other panels that share this form, which are
             ' switched by bringing one forward at a time.
             pnlMain.Focus()
-            Me.lblVersione.Text = "Maestro Palm ver 1.0"
+            Me.lblVersione.Text = NOME_APP
             Me.lblVersione.Show()
             'Leggo il file di Inizializzazione
             ReadFileINI(DIR_WORK_CE + FILE_INI_CE)
@@ -64,7 +64,7 @@ Partial Public Class frmMain
             ' The order and receipt backup tables are deleted on every successful start, so
             ' nothing in them survives into a new session.
             mCarico.Delete("carico_bck")
-            Me.Text = "Maestro Palm ver 1.0"
+            Me.Text = NOME_APP
             ' LOADAPP is set only on the success path, after loading has finished.
             LOADAPP = True
         Else

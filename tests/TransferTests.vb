@@ -15,8 +15,8 @@ Public Class TransferTests
     Public Sub OrdersAndLoadsAreSentToThePcFolderAndEmptied()
         AddAnOrderAndALoad()
         Dim boxes As List(Of String) = Closing(Sub()
-                                                   Assert.True(mOrdini.SaveToFile(1))
-                                                   Assert.True(mCarico.SaveToFile(1))
+                                                   Assert.True(mOrdini.SaveToFile(SENDNOWAIT))
+                                                   Assert.True(mCarico.SaveToFile(SENDNOWAIT))
                                                End Sub)
         Assert.Equal(2, boxes.Count)
         Assert.Equal({"[ABC123]", "1;8001234567890;2;1;Bianchi Mario;1;", "2;8001234567891;1;9;;1;"},
@@ -32,8 +32,8 @@ Public Class TransferTests
         AddAnOrderAndALoad()
         COMPUTER_NAME = ""
         Dim boxes As List(Of String) = Closing(Sub()
-                                                   Assert.False(mOrdini.SaveToFile(1))
-                                                   Assert.False(mCarico.SaveToFile(1))
+                                                   Assert.False(mOrdini.SaveToFile(SENDNOWAIT))
+                                                   Assert.False(mCarico.SaveToFile(SENDNOWAIT))
                                                End Sub)
         Assert.Equal(2, boxes.Count)
         Assert.Equal(2, Rows("select * from ordini").Count)
