@@ -435,7 +435,7 @@ Public Class Articoli
             line = line.Substring(line.IndexOf(";") + 1, line.Length - (codcat.Length + 1)).Trim
             iva = line.Substring(0, line.IndexOf(";"))
             line = line.Substring(line.IndexOf(";") + 1, line.Length - (iva.Length + 1)).Trim
-            qta = line.Substring(0, line.IndexOf(";")).ToString
+            qta = line.Substring(0, line.IndexOf(";"))
             line = line.Substring(line.IndexOf(";") + 1, line.Length - (qta.Length + 1)).Trim
 
 
@@ -533,7 +533,6 @@ Public Class Articoli
 
         Dim cmdMaestro As SqlCeCommand
         Dim fileLavoro As String
-        Dim nomePc = ""
         Dim new_line = ""
         Dim section = ""
         Dim nomefile As String
@@ -566,8 +565,6 @@ Public Class Articoli
 
 
             fileANA = New StreamReader(fileLavoro)
-
-            Dim date_input As Date
 
             'CANCELLO TUTTI I DATI ESISTENTI
 

@@ -4,7 +4,6 @@
 ''' logged and become a False, 0 or -1 result.
 ''' </summary>
 Public Class Carico
-    Private drCarico As SqlServerCe.SqlCeDataReader = Nothing
     Public drMaestroCarico As SqlServerCe.SqlCeDataReader = Nothing
 
     'private methods
@@ -14,7 +13,6 @@ Public Class Carico
         ' GetNewCodice to read back. If the insert fails after the delete, the table stays empty
         ' and the next number restarts at 1.
         Dim command As SqlServerCe.SqlCeCommand = Nothing
-        Dim drContatore As SqlServerCe.SqlCeDataReader = Nothing
 
         Try
             '***** elimino max_carico 
@@ -313,7 +311,6 @@ Public Class Carico
     Public Function InsertNew(ByVal table As String, ByVal barcode As String, ByVal codice As Integer, ByVal ArticoloNew As String, ByVal Qta As Decimal, ByVal num_carico As Integer, ByVal codfornitore As Integer, ByVal num_doc As String) As Boolean
 
         Dim command As SqlServerCe.SqlCeCommand = Nothing
-        Dim dr As SqlServerCe.SqlCeDataReader = Nothing
 
         Try
             '***** inserisco riga
@@ -353,7 +350,6 @@ Public Class Carico
     Public Function Update(ByVal table As String, ByVal codice As String, ByVal Qta As Decimal, ByVal num_carico As Integer, ByVal codfornitore As Integer) As Boolean
 
         Dim command As SqlServerCe.SqlCeCommand = Nothing
-        Dim dr As SqlServerCe.SqlCeDataReader = Nothing
         Dim sql As String
 
         Try

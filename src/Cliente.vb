@@ -9,8 +9,6 @@ Public Class Cliente
     Private myInd_2 As String
     Private myPartitaIVA As String
 
-    Private drCliente As SqlServerCe.SqlCeDataReader = Nothing
-
     ''' <summary>
     ''' Empty customer, used to call InsertNew.
     ''' </summary>

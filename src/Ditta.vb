@@ -10,8 +10,6 @@ Public Class Ditta
     Private myInd_2 As String    'Indirizzo 2
     Private myPiva As String     'Partita IVA
 
-    Dim drDitta As SqlServerCe.SqlCeDataReader = Nothing
-
     Sub New()
 
         Try

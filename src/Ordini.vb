@@ -14,7 +14,6 @@ Public Class Ordini
     ''' </summary>
     Private Function SetMaxCode(ByVal num_ordine As Integer) As Boolean
         Dim cmd As SqlCeCommand = Nothing
-        Dim drs As SqlCeDataReader = Nothing
         Try
             Dim SQLStatement As String = "delete from prog_ordini"
             cmd = New SqlCeCommand(SQLStatement, cnMaestro)
@@ -382,9 +381,7 @@ Public Class Ordini
             cmd.CommandText = SQLstatement
             cmd.ExecuteNonQuery()
             cmd.Dispose()
-            Dim RetOrdine As Boolean = True
-
-            Return RetOrdine
+            Return True
         Catch SQLexc As SqlCeException
             ShowErrors(SQLexc)
             Return False

@@ -13,7 +13,6 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub btnAggiungi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAggiungi.Click
 
-        Dim itemArticolo As New ListViewItem
         Dim qtaInserita As Integer
 
         ' The quantity comes from the new-article panel while it is showing, otherwise from the
@@ -262,7 +261,6 @@ Partial Public Class frmMain
 
         Dim exist As String
         Dim sqlString As String
-        Dim StrEdit As String
 
         ' Only Enter starts the lookup; other keys are typed normally.
         'enter premuto nella textbox codice barcode
@@ -312,7 +310,6 @@ Partial Public Class frmMain
                     'articolo presente in archivio
                     'inserisci la lista
                     If PNLSENDER <> "pnlMain" Then
-                        StrEdit = exist & (vbCr & vbCr) & "Aggiungere?"
                         Call CreateMyListArticolo(sqlString)
                         'setto la textbox con il nome dell'articolo trovato dal codice a barre
                         txtNewArticolo.Text = ListArticolo.Items(ListArticolo.FocusedItem.Index).Text

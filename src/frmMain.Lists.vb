@@ -248,9 +248,6 @@ Partial Public Class frmMain
         Dim cmd As SqlCeCommand = Nothing
         Dim dr As SqlCeDataReader = Nothing
 
-        Dim totaleordini As Decimal = 0
-        Dim itemtot As ListViewItem = New ListViewItem
-        Dim spaziobianco As New ListViewItem
 
         ListViewArchCarichi.Items.Clear()
         ListViewArchCarichi.View = View.Details
@@ -335,8 +332,6 @@ Partial Public Class frmMain
 
         Dim totaleordini As Decimal = 0
         Dim pzzcart As Integer = 0
-        Dim itemtot As ListViewItem = New ListViewItem
-        Dim spaziobianco As New ListViewItem
 
         ListArticolo.Items.Clear()
         ListArticolo.View = View.Details

@@ -436,7 +436,6 @@ Partial Public Class frmMain
         Dim cmdCliente As SqlCeCommand = Nothing
         Dim retval As Boolean
         Dim dr As SqlCeDataReader = Nothing
-        Dim flag As Boolean = False
         Dim numrow_cliente As Integer = 0
 
         Try
@@ -537,7 +536,6 @@ Partial Public Class frmMain
         Dim MaestroDataSet As DataSet = MaestroData.GetInstance().MaestroDataSet
         Dim MyTabcategorie As DataTable = Nothing
         Dim sqlDataAdapter As SqlCeDataAdapter = Nothing
-        Dim flag As Boolean = False
 
         Try
 

@@ -22,7 +22,6 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub New()
         MyBase.New()
-        Dim intDim As Integer
 
         'Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()
