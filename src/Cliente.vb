@@ -92,14 +92,13 @@ Public Class Cliente
     Public Function InsertNew(ByVal descrizione As String) As Integer
         Dim command As SqlServerCe.SqlCeCommand = Nothing
         Try
-            ' This local hides the myCode field, so Codice on this object does not change. A
-            ' failed read in GetNewCodice gives 0, and nothing is inserted.
-            Dim myCode As Integer
-            myCode = GetNewCodice()
-            If myCode = 0 Then Return -1
+            ' A failed read in GetNewCodice gives 0, and nothing is inserted.
+            Dim nuovoCodice As Integer
+            nuovoCodice = GetNewCodice()
+            If nuovoCodice = 0 Then Return -1
 
             Dim SQl As String = "INSERT into clienti (codcliente,descrizione) " & _
-                         " values (" & myCode & ", @descrizione)"
+                         " values (" & nuovoCodice & ", @descrizione)"
             command = New SqlServerCe.SqlCeCommand(SQl, cnMaestro)
             command.CommandText = sql
             command.Parameters.Add(New SqlServerCe.SqlCeParameter("@descrizione", "" & descrizione))
@@ -109,12 +108,12 @@ Public Class Cliente
             ' There is no WHERE clause, so every row of codici gets the new value and codici works
             ' as a one-row counter.
             SQl = "UPDATE CODICI" & _
-            " SET codice = " & myCode
+            " SET codice = " & nuovoCodice
             command = New SqlServerCe.SqlCeCommand(SQl, cnMaestro)
             command.CommandText = sql
             command.ExecuteNonQuery()
             command.Dispose()
-            Return myCode  'Successfully inserted new record. 
+            Return nuovoCodice  'Successfully inserted new record. 
         Catch sqlexception As SqlServerCe.SqlCeException
             ShowErrors(sqlexception)
             Return -1   'insert failed

@@ -7,8 +7,8 @@ Public Class Fornitore
     Private myCode As String     'Codice Fornitore
     Private myName As String     'Descrizione Fornitore
 
-    Sub New(ByVal codcliente As String, ByVal descrizione As String)
-        myCode = codcliente
+    Sub New(ByVal codfornitore As String, ByVal descrizione As String)
+        myCode = codfornitore
         myName = descrizione
     End Sub
 

@@ -39,25 +39,25 @@ Public Class UtilityFiles
     ''' Always writes the same five lines in a fixed order, because ReadFileINI reads them by
     ''' position, not by key.
     ''' </summary>
-    Public Shared Function WriteToFileINI(ByVal sourceFileName As String, ByVal item1 As String, ByVal item2 As String, _
-    ByVal item3 As String, ByVal item4 As String, ByVal item5 As String) As Boolean
+    Public Shared Function WriteToFileINI(ByVal sourceFileName As String, ByVal computer As String, ByVal dominio As String, _
+    ByVal password As String, ByVal attivazione As String, ByVal ricerca As String) As Boolean
         Try
             If File.Exists(sourceFileName) Then
                 File.Delete(sourceFileName)
                 Dim s1 As StreamWriter = File.CreateText(sourceFileName)
-                s1.WriteLine("computer=" & item1)
-                s1.WriteLine("dominio=" & item2)
-                s1.WriteLine("password=" & item3)
-                s1.WriteLine("attivazione=" & item4)
-                s1.WriteLine("ricerca=" & item5)
+                s1.WriteLine("computer=" & computer)
+                s1.WriteLine("dominio=" & dominio)
+                s1.WriteLine("password=" & password)
+                s1.WriteLine("attivazione=" & attivazione)
+                s1.WriteLine("ricerca=" & ricerca)
                 s1.Close()
             Else
                 Dim sw As StreamWriter = File.AppendText(sourceFileName)
-                sw.WriteLine("computer=" & item1)
-                sw.WriteLine("dominio=" & item2)
-                sw.WriteLine("password=" & item3)
-                sw.WriteLine("attivazione=" & item4)
-                sw.WriteLine("ricerca=" & item5)
+                sw.WriteLine("computer=" & computer)
+                sw.WriteLine("dominio=" & dominio)
+                sw.WriteLine("password=" & password)
+                sw.WriteLine("attivazione=" & attivazione)
+                sw.WriteLine("ricerca=" & ricerca)
                 sw.Close()
             End If
             Return True
