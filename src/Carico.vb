@@ -43,9 +43,9 @@ Public Class Carico
 
     ''' <summary>
     ''' Exports every row of carico, whatever its prog, to a text file. The file is copied to
-    ''' COMPUTER_NAME through CopyCEPC, and then carico is emptied. With no rows and flag_mod = SENDWAIT it
-    ''' returns False. With no rows and any other flag_mod it returns True without copying. An
-    ''' exception shows the error and ends with no Return, which yields False.
+    ''' COMPUTER_NAME through CopyCEPC, and then carico is emptied. With no rows and flag_mod =
+    ''' SENDWAIT it returns False. With no rows and any other flag_mod it returns True without
+    ''' copying. An exception shows the error and ends with no Return, which yields False.
     ''' </summary>
     Public Function SaveToFile(ByVal flag_mod As Integer) As Boolean
 

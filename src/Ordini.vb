@@ -106,8 +106,8 @@ Public Class Ordini
             drOrdini.Dispose()
             cmd.Dispose()
 
-            ' With no rows and flag_mod other than SENDWAIT, the empty export is deleted and True is
-            ' returned with no message.
+            ' With no rows and flag_mod other than SENDWAIT, the empty export is deleted and True
+            ' is returned with no message.
             If iRowRecord = 0 Then
                 If flag_mod = SENDWAIT Then
                     MsgBox("Nessun Ordine inserito", MsgBoxStyle.Information)
